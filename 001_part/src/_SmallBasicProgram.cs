@@ -2,6 +2,10 @@ sealed class _SmallBasicProgram
 {
   static Microsoft.SmallBasic.Library.Primitive p;
   static Microsoft.SmallBasic.Library.Primitive k;
+  static void Main()
+  {
+    _Main();
+  }
   static void _Main()
   {
     Microsoft.SmallBasic.Library.Internal.SmallBasicApplication.BeginProgram();
