@@ -56,7 +56,8 @@ Public Class frmCODKEYTests
     Public Sub ClosingShowsTheAboutMessage()
         Dim message As String = Nothing
         Using form As New KeyedForm, answer As New Timer With {.Interval = 100}
-            'Runs inside the message box's own loop: reads the open message box and answers it.
+            'Runs inside the message box's own loop: reads the open message box (under Mono a form that
+            'keeps its text in msgbox_text) and answers it.
             AddHandler answer.Tick,
                 Sub()
                     For Each open As Form In Application.OpenForms
