@@ -11,7 +11,7 @@ namespace Microsoft.SmallBasic.Library
 
     Primitive(string text)
     {
-      this.text = text ?? "";
+      this.text = text;
     }
 
     public static implicit operator Primitive(string text)
@@ -45,6 +45,7 @@ namespace Microsoft.SmallBasic.Library
       return double.TryParse(ToString(), NumberStyles.Float, CultureInfo.InvariantCulture, out number) ? number : 0;
     }
 
+    // A default value, made by no constructor, holds no text: it reads as empty.
     public override string ToString()
     {
       return text ?? "";
