@@ -1,7 +1,7 @@
 sealed class _SmallBasicProgram
 {
-  static Microsoft.SmallBasic.Library.Primitive p;
-  static Microsoft.SmallBasic.Library.Primitive k;
+  static Microsoft.SmallBasic.Library.Primitive keyName;
+  static Microsoft.SmallBasic.Library.Primitive keyCode;
   static void Main()
   {
     _Main();
@@ -28,11 +28,11 @@ sealed class _SmallBasicProgram
   }
   static void klavd()
   {
-    // p and k are shared with klavu, so each handler overwrites what the other stored.
-    p = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
-    k = Microsoft.SmallBasic.Library.Text.GetCharacterCode(p);
+    // keyName and keyCode are shared with klavu, so each handler overwrites what the other stored.
+    keyName = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
+    keyCode = Microsoft.SmallBasic.Library.Text.GetCharacterCode(keyName);
     // An empty LastKey is skipped, which leaves the previous name and code on screen.
-    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(p != (Microsoft.SmallBasic.Library.Primitive)""))
+    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != (Microsoft.SmallBasic.Library.Primitive)""))
     {
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "White";
       // The white fill spans both text rows (y 40 to 80) so the old name and code are erased
@@ -40,22 +40,22 @@ sealed class _SmallBasicProgram
       // BrushColor.
       Microsoft.SmallBasic.Library.GraphicsWindow.FillRectangle(120, 40, 70, 40);
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "Black";
-      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(120, 40, p);
-      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(120, 60, k);
+      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(120, 40, keyName);
+      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(120, 60, keyCode);
     }
   }
   static void klavu()
   {
-    p = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
-    k = Microsoft.SmallBasic.Library.Text.GetCharacterCode(p);
-    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(p != (Microsoft.SmallBasic.Library.Primitive)""))
+    keyName = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
+    keyCode = Microsoft.SmallBasic.Library.Text.GetCharacterCode(keyName);
+    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != (Microsoft.SmallBasic.Library.Primitive)""))
     {
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "White";
       // This is the same erase-and-redraw as klavd, shifted to the KeyUp column at x 220.
       Microsoft.SmallBasic.Library.GraphicsWindow.FillRectangle(220, 40, 70, 40);
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "Black";
-      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(220, 40, p);
-      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(220, 60, k);
+      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(220, 40, keyName);
+      Microsoft.SmallBasic.Library.GraphicsWindow.DrawText(220, 60, keyCode);
     }
   }
 }
