@@ -32,7 +32,7 @@ sealed class _SmallBasicProgram
     keyName = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
     keyCode = Microsoft.SmallBasic.Library.Text.GetCharacterCode(keyName);
     // An empty LastKey is skipped, which leaves the previous name and code on screen.
-    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != (Microsoft.SmallBasic.Library.Primitive)""))
+    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != ""))
     {
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "White";
       // The white fill spans both text rows (y 40 to 80) so the old name and code are erased
@@ -48,7 +48,7 @@ sealed class _SmallBasicProgram
   {
     keyName = Microsoft.SmallBasic.Library.GraphicsWindow.LastKey;
     keyCode = Microsoft.SmallBasic.Library.Text.GetCharacterCode(keyName);
-    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != (Microsoft.SmallBasic.Library.Primitive)""))
+    if (Microsoft.SmallBasic.Library.Primitive.ConvertToBoolean(keyName != ""))
     {
       Microsoft.SmallBasic.Library.GraphicsWindow.BrushColor = "White";
       // This is the same erase-and-redraw as klavd, shifted to the KeyUp column at x 220.
