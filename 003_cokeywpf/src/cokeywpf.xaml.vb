@@ -16,15 +16,15 @@ Class wpfCODKEY
     Private Sub wpfCODKEY_KeyDown(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles Me.KeyDown
         ' The Integer holds the Key enum's numeric code; a label given e.Key itself shows its
         ' name.
-        Dim n1 As Integer = e.Key
+        Dim keyCode As Integer = e.Key
         lblDOWN.Content = e.Key
-        lblPRESS.Content = n1
+        lblPRESS.Content = keyCode
     End Sub
 
     Private Sub wpfCODKEY_KeyUp(sender As Object, e As System.Windows.Input.KeyEventArgs) Handles Me.KeyUp
-        Dim n1 As Integer = e.Key
+        Dim keyCode As Integer = e.Key
         lblUP.Content = e.Key
         ' Key up also overwrites the code label.
-        lblPRESS.Content = n1
+        lblPRESS.Content = keyCode
     End Sub
 End Class
